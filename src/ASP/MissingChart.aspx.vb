@@ -15,6 +15,7 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()> _
 Public Class mrd_missingchart_aspx
     Inherits Global.MRD_MissingChart
+    Implements System.Web.SessionState.IRequiresSessionState
 
     ''' <summary>
     ''' These fields are shared across all instances. The first instance reads the string resource
@@ -744,7 +745,9 @@ Public Class mrd_missingchart_aspx
         ' triggers.
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control9))
         ctrl.ID = "UpdatePanel1"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "height:100%")
+        ' The framework's UpdatePanel takes the style through IAttributeAccessor; Mono's lacks that
+        ' interface, and a cast to it aborts the process, so there the style is left off.
+        TryCast(CObj(ctrl), IAttributeAccessor)?.SetAttribute("style", "height:100%")
         Return ctrl
     End Function
 
