@@ -25,7 +25,6 @@ start() {
     runuser -u postgres -- "$PGBIN/initdb" -D "$PGDATA" -A trust -U postgres >"$RUN/initdb.log"
     printf "port = %s\nlisten_addresses = '127.0.0.1'\nunix_socket_directories = ''\n" "$DB_PORT" >>"$PGDATA/postgresql.conf"
     runuser -u postgres -- "$PGBIN/pg_ctl" -D "$PGDATA" -l "$PGDATA/server.log" -w start >/dev/null
-    head -1 "$PGDATA/postmaster.pid" >"$RUN/postgres.pid"
     psql -h 127.0.0.1 -p "$DB_PORT" -U postgres -q -v ON_ERROR_STOP=1 -c "CREATE DATABASE mrd"
     psql -h 127.0.0.1 -p "$DB_PORT" -U postgres -q -v ON_ERROR_STOP=1 -d mrd -f db/schema.sql -f db/sample-data.sql
 
@@ -65,16 +64,22 @@ CONF
     return 1
 }
 
+# Stops the process whose id is the first line of the file $2 with the signal $1.
+stop_process() {
+    [ -f "$2" ] || return 0
+    local pid
+    pid=$(head -1 "$2")
+    kill "-$1" "$pid" 2>/dev/null || true
+    while kill -0 "$pid" 2>/dev/null; do sleep 0.2; done
+    rm -f "$2"
+}
+
+# Mono leaves SIGINT to the program, so nginx and the FastCGI server get SIGTERM; PostgreSQL
+# gets SIGINT, its fast shutdown, at the id in its own pid file (the tests restart it).
 stop() {
-    # SIGINT is PostgreSQL's fast shutdown; Mono leaves SIGINT to the program, so the others get SIGTERM.
-    for name in nginx fastcgi postgres; do
-        if [ -f "$RUN/$name.pid" ]; then
-            pid=$(cat "$RUN/$name.pid")
-            kill "-$([ $name = postgres ] && echo INT || echo TERM)" "$pid" 2>/dev/null || true
-            while kill -0 "$pid" 2>/dev/null; do sleep 0.2; done
-            rm -f "$RUN/$name.pid"
-        fi
-    done
+    stop_process TERM "$RUN/nginx.pid"
+    stop_process TERM "$RUN/fastcgi.pid"
+    stop_process INT "$PGDATA/postmaster.pid"
 }
 
 case "${1:-}" in
