@@ -16,6 +16,7 @@ PGDATA=/tmp/missingchart-db-$DB_PORT
 URL=http://127.0.0.1:$WEB_PORT/MRD/MissingChart.aspx
 
 start() {
+    stop
     dotnet build src/App.vbproj -nologo -v quiet
     mkdir -p "$RUN"
 
