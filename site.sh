@@ -75,8 +75,8 @@ stop_process() {
     rm -f "$2"
 }
 
-# Mono leaves SIGINT to the program, so nginx and the FastCGI server get SIGTERM; PostgreSQL
-# gets SIGINT, its fast shutdown, at the id in its own pid file (the tests restart it).
+# The FastCGI server does not stop on SIGINT, so it and nginx get SIGTERM; PostgreSQL gets
+# SIGINT, its fast shutdown, at the id in its own pid file (the tests restart it).
 stop() {
     stop_process TERM "$RUN/nginx.pid"
     stop_process TERM "$RUN/fastcgi.pid"

@@ -5,6 +5,8 @@ Imports Npgsql
 Namespace Cylaza.Sysatro.CAS.Core
     Public Class DoctorBLL
 
+        Private _db As New ClassDbFunctions
+
         ''' <summary>
         ''' The doctors matching every criterion. A criterion's field is a DoctorDto property, which
         ''' is also its column's name; its operator is "=" or "like".
@@ -20,7 +22,7 @@ Namespace Cylaza.Sysatro.CAS.Core
                 parameters.Add(New NpgsqlParameter("p" & parameters.Count, If(item.Value, DBNull.Value)))
             Next
             Dim doctors As New List(Of DoctorDto)
-            For Each row As DataRow In New ClassDbFunctions().GetDataTable(sql & " ORDER BY docname", parameters.ToArray()).Rows
+            For Each row As DataRow In _db.GetDataTable(sql & " ORDER BY docname", parameters.ToArray()).Rows
                 doctors.Add(New DoctorDto With {.DoCode = row("docode"), .DocName = row("docname"), .Salutation = row("salutation")})
             Next
             Return doctors
