@@ -44,11 +44,17 @@ Public Class BrowserTests
     <Fact>
     Public Sub SelectAllChoosesEveryDoctor()
         _browser.Click("#lblDocName")
+        _browser.PostBack("#divDocSel li[data-docode='D01'] > a")
+        _browser.PostBack("#divDocSel li[data-docode='D02'] > a")
+        _browser.Click("#imgDocClose")
+        _browser.PostBack("#btnShow")
+        Assert.Equal({"V101", "V102"}, _browser.Charts())
+        _browser.Click("#lblDocName")
+        Assert.False(_browser.Driver.FindElement(By.Id("ChkDrAll")).Selected)
         _browser.PostBack("#ChkDrAll")
         Assert.Equal("Selected Doctor's", _browser.Driver.FindElement(By.Id("lblDocName")).Text)
         Assert.True(_browser.Driver.FindElement(By.Id("ChkDrAll")).Selected)
-        _browser.PostBack("#btnShow")
-        Assert.Equal({"V101", "V102"}, _browser.Charts())
+        Assert.Equal("D01,D02,D03", CStr(_browser.Js("return $('#hiddoccode').val().split(',').sort().join(',');")))
     End Sub
 
     ''' <summary>Picks, from the reason list of the first row's box, the reason with that text.</summary>
