@@ -1,12 +1,12 @@
 -- Sample data, dated from the day it is loaded so that today's list is not empty.
 INSERT INTO doctor VALUES
     ('D01', 'ANIL KUMAR', 'Dr.', 'Cardiology'),
-    ('D02', 'MEERA NAIR', 'Dr.', 'Orthopaedics'),
+    ('D02', 'MEERA NAIR', 'Dr.', 'Obstetrics & Gynaecology'),
     ('D03', 'JOHN MATHEW', 'Dr.', 'General Medicine');
 
 INSERT INTO patient VALUES
     ('P1001', 'Mr.', 'Ravi Shankar'),
-    ('P1002', 'Mrs', 'Lakshmi Menon'),
+    ('P1002', 'Mrs', 'Lakshmi D''Souza'),
     ('P1003', 'Ms.', 'Anjali Das'),
     ('P1004', 'Mr.', 'Thomas George'),
     ('P1005', 'Mrs.', 'Fathima Beevi');

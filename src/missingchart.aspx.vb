@@ -75,6 +75,7 @@ Partial Public Class MRD_MissingChart
 
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Failed to Load chart list.');")
         End Try
     End Sub
 
@@ -119,7 +120,7 @@ Partial Public Class MRD_MissingChart
             details = "<table id='PDCTable' style='width:100%; border:none;' cellpadding='5'>"
             For chklist = 0 To gd.Rows.Count - 1 Step 1
                 details &= "<tr>"
-                details &= "<td> " & StrConv(IIf(IsDBNull(gd.Rows(chklist).Item("DOC_NAME")) = True, "", gd.Rows(chklist).Item("DOC_NAME")), VbStrConv.ProperCase) & "</td>"
+                details &= "<td> " & HttpUtility.HtmlEncode(StrConv(IIf(IsDBNull(gd.Rows(chklist).Item("DOC_NAME")) = True, "", gd.Rows(chklist).Item("DOC_NAME")), VbStrConv.ProperCase)) & "</td>"
                 details = details & "<td data-Docode=" & IIf(IsDBNull(gd.Rows(chklist).Item("DO_CODE")) = False, gd.Rows(chklist).Item("DO_CODE"), "") & " style='display:none;'><input type='checkbox' id='chk' /></td>"
                 details &= "</tr>"
             Next
@@ -219,11 +220,11 @@ Partial Public Class MRD_MissingChart
                     End If
                     If chklist = 0 Then
                         'DRSELECTION
-                        DrSelContainer = DrSelContainer & "<li data-docode=" & k("DO_CODE") & " data-docname=" & StrConv(Trim(k("DOC_NAME")), VbStrConv.ProperCase) & "><a href='#' " & act & "style='margin-top:11px' >" & StrConv(Trim(k("DOC_NAME")), VbStrConv.ProperCase) & "<input type='checkbox' " & chk & " " & act & " style='float: right;margin-right: 19px;top: 3px;border-style: none;display:none;'/></a></li>"
+                        DrSelContainer = DrSelContainer & "<li data-docode=" & k("DO_CODE") & " data-docname='" & HttpUtility.HtmlEncode(StrConv(Trim(k("DOC_NAME")), VbStrConv.ProperCase)) & "'><a href='#' " & act & "style='margin-top:11px' >" & HttpUtility.HtmlEncode(StrConv(Trim(k("DOC_NAME")), VbStrConv.ProperCase)) & "<input type='checkbox' " & chk & " " & act & " style='float: right;margin-right: 19px;top: 3px;border-style: none;display:none;'/></a></li>"
                         'DRSELECTION ENds here
                     Else
                         'DRSELETION 
-                        DrSelContainer = DrSelContainer & "<li data-docode=" & k("DO_CODE") & " data-docname=" & StrConv(Trim(k("DOC_NAME")), VbStrConv.ProperCase) & "><a href='#' " & act & " >" & StrConv(Trim(k("DOC_NAME")), VbStrConv.ProperCase) & "<input type='checkbox' " & chk & " " & act & " style='float: right;margin-right: 19px;top: 3px;border-style: none;display:none'/></a></li>"
+                        DrSelContainer = DrSelContainer & "<li data-docode=" & k("DO_CODE") & " data-docname='" & HttpUtility.HtmlEncode(StrConv(Trim(k("DOC_NAME")), VbStrConv.ProperCase)) & "'><a href='#' " & act & " >" & HttpUtility.HtmlEncode(StrConv(Trim(k("DOC_NAME")), VbStrConv.ProperCase)) & "<input type='checkbox' " & chk & " " & act & " style='float: right;margin-right: 19px;top: 3px;border-style: none;display:none'/></a></li>"
                     End If
                     chklist = chklist + 1
                 Next

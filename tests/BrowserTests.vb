@@ -19,6 +19,7 @@ Public Class BrowserTests
         _browser.Click("#lblselcdoc")
         _browser.PostBack("#btnShow")
         Assert.Equal({"V097", "V103", "V105"}, _browser.Charts())
+        Assert.Equal("Mrs. Lakshmi D'Souza", CStr(_browser.Js("return $('.RwData:first td[title]').attr('title');")))
         Assert.Equal(Day(-1), CStr(_browser.Js("return $('#txtFrom').val();")))
         Assert.True(CBool(_browser.Js("return $('#lblselcdoc').hasClass('lblchkd');")))
         Assert.Empty(CType(_browser.Js("return scriptErrors;"), IEnumerable(Of Object)))
@@ -34,6 +35,7 @@ Public Class BrowserTests
     <Fact>
     Public Sub ChoosingOneDoctorNamesThemAndShowListsTheirCharts()
         _browser.Click("#lblDocName")
+        Assert.Equal("Anil Kumar", CStr(_browser.Js("return $('#divDocSel li[data-docode=D01]').attr('data-docname');")))
         _browser.PostBack("#divDocSel li[data-docode='D01'] > a")
         Assert.Equal("Dr. Anil Kumar", _browser.Driver.FindElement(By.Id("lblDocName")).Text)
         Assert.True(_browser.Driver.FindElement(By.Id("divDocSel")).Displayed)

@@ -18,7 +18,8 @@ Public Class PageTests
     Public Sub ListsTheRangesChartsOfTheChosenVisitType()
         Dim page As New PageClient()
         Assert.Equal({"1|" & Day(0) & " 09:30:00 AM|OP|P1001|Mr. Ravi Shankar|ANIL KUMAR , Cardiology|",
-                      "2||OP|P1002|Mrs. Lakshmi Menon|MEERA NAIR , Orthopaedics|"}, page.Rows())
+                      "2||OP|P1002|Mrs. Lakshmi D'Souza|MEERA NAIR , Obstetrics & Gynaecology|"}, page.Rows())
+        Assert.Contains("Obstetrics &amp; Gynaecology", page.Html)
         Assert.Equal({"V103", "V105"}, page.Post("btnShow", "hidsel", "1").Charts())
         Assert.Contains("$('#lblselcdoc').addClass('lblchkd');", page.Html)
         Assert.Equal({"V097", "V096", "V101", "V102", "V103", "V105"}, page.Post("btnShow", "hidsel", "2", "txtFrom", Day(-1)).Charts())

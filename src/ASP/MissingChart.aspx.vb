@@ -567,10 +567,10 @@ Public Class mrd_missingchart_aspx
         Dim container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' Every dot is stripped and exactly one is appended, so "Mr." and "Mr" both give "Mr.",
         ' and an empty salutation gives a lone ".".
-        target.SetDataBoundString(0, Convert.ToString(container.DataItem("Salutation").ToString().Replace(".", "") & ".", CultureInfo.CurrentCulture))
-        target.SetDataBoundString(1, Convert.ToString(container.DataItem("ptc_ptname"), CultureInfo.CurrentCulture))
-        target.SetDataBoundString(2, Convert.ToString(container.DataItem("Salutation").ToString().Replace(".", "") & ".", CultureInfo.CurrentCulture))
-        target.SetDataBoundString(3, Convert.ToString(container.DataItem("ptc_ptname"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, System.Web.HttpUtility.HtmlEncode(Convert.ToString(container.DataItem("Salutation").ToString().Replace(".", "") & ".", CultureInfo.CurrentCulture)))
+        target.SetDataBoundString(1, System.Web.HttpUtility.HtmlEncode(Convert.ToString(container.DataItem("ptc_ptname"), CultureInfo.CurrentCulture)))
+        target.SetDataBoundString(2, System.Web.HttpUtility.HtmlEncode(Convert.ToString(container.DataItem("Salutation").ToString().Replace(".", "") & ".", CultureInfo.CurrentCulture)))
+        target.SetDataBoundString(3, System.Web.HttpUtility.HtmlEncode(Convert.ToString(container.DataItem("ptc_ptname"), CultureInfo.CurrentCulture)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -605,8 +605,8 @@ Public Class mrd_missingchart_aspx
         Dim container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' The doctor cell appends " ," after the name, and the description follows in the next
         ' bound slot.
-        target.SetDataBoundString(0, Convert.ToString(container.DataItem("dctr_name") & " ,", CultureInfo.CurrentCulture))
-        target.SetDataBoundString(1, Convert.ToString(container.DataItem("descr"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, System.Web.HttpUtility.HtmlEncode(Convert.ToString(container.DataItem("dctr_name") & " ,", CultureInfo.CurrentCulture)))
+        target.SetDataBoundString(1, System.Web.HttpUtility.HtmlEncode(Convert.ToString(container.DataItem("descr"), CultureInfo.CurrentCulture)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()> _
