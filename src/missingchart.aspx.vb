@@ -209,7 +209,6 @@ Partial Public Class MRD_MissingChart
                         Next
                     Else
                         'chec if page load first time, if yest load selection,
-                        Dim td As String = hdnDocCodeTemp.Value
                         If hdnIpPageFirstTimeLoad.Value = True Then
                             act = " class='Active' "
                             chk = " checked='checked' "
